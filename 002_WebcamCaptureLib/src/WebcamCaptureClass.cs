@@ -15,6 +15,34 @@ namespace WebcamCaptureLib {
     [ComSourceInterfaces("WebcamCaptureLib._DWebcamCaptureEvents\0\0")]
     public class WebcamCaptureClass : _DWebcamCapture, WebcamCapture, _DWebcamCaptureEvents_Event {
         
+        [DispId(1)]
+        public virtual extern string XLicenseKey {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            [param: MarshalAs(UnmanagedType.BStr)]
+            set;
+        }
+        
+        [DispId(2)]
+        public virtual extern short XOutputFileType {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            set;
+        }
+        
+        public virtual extern event _DWebcamCaptureEvents_MouseUpEventHandler MouseUp;
+        
+        public virtual extern event _DWebcamCaptureEvents_MouseMoveEventHandler MouseMove;
+        
+        public virtual extern event _DWebcamCaptureEvents_MouseDownEventHandler MouseDown;
+        
+        public virtual extern event _DWebcamCaptureEvents_DblClickEventHandler DblClick;
+        
+        public virtual extern event _DWebcamCaptureEvents_ClickEventHandler Click;
+        
         /// <summary>
         /// Every member here is extern with Runtime code type; the CLR routes the call to the COM
         /// object, and the DispIds must stay equal to those in _DWebcamCapture.

@@ -15,6 +15,20 @@ namespace WebcamCaptureLib {
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DWebcamCapture {
         
+        [DispId(1)]
+        string XLicenseKey {
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+            [param: MarshalAs(UnmanagedType.BStr)]
+            set;
+        }
+        
+        [DispId(2)]
+        short XOutputFileType {
+            get;
+            set;
+        }
+        
         /// <summary>
         /// Returns a short, so device counts above 32767 cannot be represented; enumerate names
         /// with indexes from 0 up to this count minus one.
