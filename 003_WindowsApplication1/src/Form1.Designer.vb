@@ -450,7 +450,7 @@ Partial Class Form1
         Me.AxWebcamCapture1.Enabled = True
         Me.AxWebcamCapture1.Location = New System.Drawing.Point(8, 8)
         Me.AxWebcamCapture1.Name = "AxWebcamCapture1"
-        Me.AxWebcamCapture1.OcxState = CType(resources.GetObject("AxWebcamCapture1.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.AxWebcamCapture1.OcxState = CType(resources.GetObject("AxWebcamCapture1.OcxState"), AxWebcamCaptureLib.AxWebcamCapture.State)
         Me.AxWebcamCapture1.Size = New System.Drawing.Size(408, 328)
         Me.AxWebcamCapture1.TabIndex = 53
         '
