@@ -30,7 +30,7 @@ Public Class Form1
         Dim AudioDevicesCount As Int32
         Dim I As Int32
         VideoDevicesCount = AxWebcamCapture1.GetVideoDevicesCount()
-        For I = 1 To VideoDevicesCount
+        For I = 0 To VideoDevicesCount - 1
             cboVideoDevices.Items.Add(AxWebcamCapture1.GetVideoDevicesName(I))
         Next I
         If cboVideoDevices.Items.Count > 0 Then
@@ -38,7 +38,7 @@ Public Class Form1
         End If
         'show all audio devices
         AudioDevicesCount = AxWebcamCapture1.GetAudioDevicesCount()
-        For I = 1 To AudioDevicesCount
+        For I = 0 To AudioDevicesCount - 1
             cboAudioDevices.Items.Add(AxWebcamCapture1.GetAudioDevicesName(I))
         Next I
         If cboAudioDevices.Items.Count > 0 Then
@@ -56,7 +56,7 @@ Public Class Form1
         'show all avi compressors
         Dim AVICompressorsCount As Int32
         AVICompressorsCount = AxWebcamCapture1.GetAVICompressorsCount()
-        For I = 1 To AVICompressorsCount
+        For I = 0 To AVICompressorsCount - 1
             cboAVICompressors.Items.Add(AxWebcamCapture1.GetAVICompressorsName(I))
         Next I
         If cboAVICompressors.Items.Count > 0 Then
@@ -66,8 +66,8 @@ Public Class Form1
         'show wmv profile
 
             WmvGroupIndex = AxWebcamCapture1.GetWmvProfileCount()
-            ' WMV profiles are read from 0 to count-1, unlike the device and compressor loops that
-            ' start at 1. SetWmvProfile later gets cboWmvProfile.SelectedIndex directly, so this
+            ' WMV profiles are read from 0 to count-1, like the device and compressor loops.
+            ' SetWmvProfile later gets cboWmvProfile.SelectedIndex directly, so this
             ' list must keep the control's profile order.
             For I = 0 To WmvGroupIndex - 1
                 cboWmvProfile.Items.Add(AxWebcamCapture1.GetWmvProfileName(I))
