@@ -28,7 +28,7 @@ Public Class Form1Tests
     End Function
 
     ' Runs action while a timer answers the first modal window that opens; returns its title, or Nothing.
-    Friend Shared Function Answer(action As Action, reply As Action(Of Form)) As String
+    Private Shared Function Answer(action As Action, reply As Action(Of Form)) As String
         Dim title As String = Nothing
         Using timer As New Timer With {.Interval = 300}
             AddHandler timer.Tick, Sub()
