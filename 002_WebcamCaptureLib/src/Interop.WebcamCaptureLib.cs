@@ -28,6 +28,11 @@ namespace WebcamCaptureLib {
 
         public void remove_MouseUp(_DWebcamCaptureEvents_MouseUpEventHandler handler) {
             lock(this) {
+                // There is no list before the first add or after the last remove: nothing to
+                // remove.
+                if ((m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 for (int index = 0; (index < count); index = (index + 1)) {
                     _DWebcamCaptureEvents_SinkHelper helper = ((_DWebcamCaptureEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -73,6 +78,9 @@ namespace WebcamCaptureLib {
 
         public void remove_MouseMove(_DWebcamCaptureEvents_MouseMoveEventHandler handler) {
             lock(this) {
+                if ((m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 for (int index = 0; (index < count); index = (index + 1)) {
                     _DWebcamCaptureEvents_SinkHelper helper = ((_DWebcamCaptureEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -109,6 +117,9 @@ namespace WebcamCaptureLib {
 
         public void remove_MouseDown(_DWebcamCaptureEvents_MouseDownEventHandler handler) {
             lock(this) {
+                if ((m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 for (int index = 0; (index < count); index = (index + 1)) {
                     _DWebcamCaptureEvents_SinkHelper helper = ((_DWebcamCaptureEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -145,6 +156,9 @@ namespace WebcamCaptureLib {
 
         public void remove_DblClick(_DWebcamCaptureEvents_DblClickEventHandler handler) {
             lock(this) {
+                if ((m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 for (int index = 0; (index < count); index = (index + 1)) {
                     _DWebcamCaptureEvents_SinkHelper helper = ((_DWebcamCaptureEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -181,6 +195,9 @@ namespace WebcamCaptureLib {
 
         public void remove_Click(_DWebcamCaptureEvents_ClickEventHandler handler) {
             lock(this) {
+                if ((m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int count = m_aEventSinkHelpers.Count;
                 for (int index = 0; (index < count); index = (index + 1)) {
                     _DWebcamCaptureEvents_SinkHelper helper = ((_DWebcamCaptureEvents_SinkHelper)(m_aEventSinkHelpers[index]));

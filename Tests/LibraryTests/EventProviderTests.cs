@@ -30,11 +30,12 @@ public class EventProviderTests {
     }
 
     [Fact]
-    public void EachHandlerGetsItsOwnSinkAndRemoveUnadvisesOnlyTheFirstMatch() {
+    public void EachHandlerGetsItsOwnSinkAndRemoveUnadvisesOnlyTheFirstMatchOrNothing() {
         var cp = new ConnectionPoint();
         var events = CreateProvider(cp);
         var calls = new List<string>();
         _DWebcamCaptureEvents_ClickEventHandler click = () => calls.Add("click");
+        events.Click -= click;
         events.Click += click;
         events.Click += click;
         events.MouseDown += (button, shift, x, y) => calls.Add("down " + button + " " + shift + " " + x + " " + y);
