@@ -92,6 +92,10 @@ Public Class Form1
         Dim strFileName As String
         ' Each snapshot overwrites the same bitmap in the application folder.
         strFileName = App_Path() & "\" & "x360image" & ".bmp"
+        ' The bitmap shown keeps that file open until it is disposed, so it is let go first.
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
+        PictureBox1.Image = Nothing
+        If Not oldImage Is Nothing Then oldImage.Dispose()
         AxWebcamCapture1.GetCurrentImage(strFileName)
         PictureBox1.Image = System.Drawing.Image.FromFile(strFileName)
         MsgBox(strFileName & " is saved completely", , )

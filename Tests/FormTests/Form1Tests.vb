@@ -164,6 +164,9 @@ Public Class Form1Tests
             Assert.NotNull(message)
             Assert.True(IO.File.Exists(file))
             Assert.Equal(New Drawing.Size(320, 240), form.PictureBox1.Image.Size)
+            Dim first = form.PictureBox1.Image
+            Assert.NotNull(Answer(AddressOf form.cmdGetCurrentImage.PerformClick, Sub(box) box.Close()))
+            Assert.Throws(Of ArgumentException)(Function() first.Width)
         End Using
     End Sub
 
