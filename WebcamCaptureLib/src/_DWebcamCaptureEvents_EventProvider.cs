@@ -246,26 +246,8 @@ namespace WebcamCaptureLib {
         /// empty helper list. It runs only when m_ConnectionPoint is null.
         /// </summary>
         private void Init() {
-            UCOMIConnectionPoint tempCP = null;
-            Guid tempGuid = new Guid(new byte[] {
-                        79,
-                        229,
-                        207,
-                        141,
-                        42,
-                        237,
-                        163,
-                        65,
-                        148,
-                        214,
-                        150,
-                        201,
-                        201,
-                        157,
-                        114,
-                        186});
-            m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out tempCP);
-            m_ConnectionPoint = ((UCOMIConnectionPoint)(tempCP));
+            Guid tempGuid = typeof(_DWebcamCaptureEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref tempGuid, out m_ConnectionPoint);
             // A fresh list is created together with each new connection point, so cookies from a
             // released connection are never kept.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
