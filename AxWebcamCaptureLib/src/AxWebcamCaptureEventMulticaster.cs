@@ -16,31 +16,26 @@ namespace AxWebcamCaptureLib
         }
         public virtual void MouseUp(short button, short shift, int x, int y)
         {
-            _DWebcamCaptureEvents_MouseUpEvent _DWebcamCaptureEvents_MouseUpEvent = new _DWebcamCaptureEvents_MouseUpEvent(button, shift, x, y);
             // The wrapper itself is passed as sender, so application handlers see the hosting
             // control rather than this sink object.
-            parent.RaiseOnMouseUpEvent(parent, _DWebcamCaptureEvents_MouseUpEvent);
+            parent.RaiseOnMouseUpEvent(parent, new _DWebcamCaptureEvents_MouseUpEvent(button, shift, x, y));
         }
         public virtual void MouseMove(short button, short shift, int x, int y)
         {
-            _DWebcamCaptureEvents_MouseMoveEvent _DWebcamCaptureEvents_MouseMoveEvent = new _DWebcamCaptureEvents_MouseMoveEvent(button, shift, x, y);
-            parent.RaiseOnMouseMoveEvent(parent, _DWebcamCaptureEvents_MouseMoveEvent);
+            parent.RaiseOnMouseMoveEvent(parent, new _DWebcamCaptureEvents_MouseMoveEvent(button, shift, x, y));
         }
         public virtual void MouseDown(short button, short shift, int x, int y)
         {
-            _DWebcamCaptureEvents_MouseDownEvent _DWebcamCaptureEvents_MouseDownEvent = new _DWebcamCaptureEvents_MouseDownEvent(button, shift, x, y);
-            parent.RaiseOnMouseDownEvent(parent, _DWebcamCaptureEvents_MouseDownEvent);
+            parent.RaiseOnMouseDownEvent(parent, new _DWebcamCaptureEvents_MouseDownEvent(button, shift, x, y));
         }
         public virtual void DblClick()
         {
             // Click and double-click carry no data, so an empty EventArgs is passed.
-            System.EventArgs eventArgs = new System.EventArgs(); 
-            parent.RaiseOnDblClick(parent, eventArgs);
+            parent.RaiseOnDblClick(parent, new System.EventArgs());
         }
         public virtual void Click()
         {
-            System.EventArgs eventArgs = new System.EventArgs(); 
-            parent.RaiseOnClickEvent(parent, eventArgs);
+            parent.RaiseOnClickEvent(parent, new System.EventArgs());
         }
     }
 }
