@@ -20,7 +20,7 @@ Public Class Form1
         cmdStopCapture.Enabled = False
 
 
-        Dim WmvGroupIndex As Int32
+        Dim WmvProfileCount As Int32
 
         cboWmvProfile.Enabled = False
         txtFileName.Text = App_Path() & "\" & "x360video"
@@ -65,11 +65,11 @@ Public Class Form1
 
         'show wmv profile
 
-            WmvGroupIndex = AxWebcamCapture1.GetWmvProfileCount()
+            WmvProfileCount = AxWebcamCapture1.GetWmvProfileCount()
             ' WMV profiles are read from 0 to count-1, like the device and compressor loops.
             ' SetWmvProfile later gets cboWmvProfile.SelectedIndex directly, so this
             ' list must keep the control's profile order.
-            For I = 0 To WmvGroupIndex - 1
+            For I = 0 To WmvProfileCount - 1
                 cboWmvProfile.Items.Add(AxWebcamCapture1.GetWmvProfileName(I))
             Next I
 
