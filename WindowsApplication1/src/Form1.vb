@@ -65,17 +65,17 @@ Public Class Form1
 
         'show wmv profile
 
-            WmvProfileCount = AxWebcamCapture1.GetWmvProfileCount()
-            ' WMV profiles are read from 0 to count-1, like the device and compressor loops.
-            ' SetWmvProfile later gets cboWmvProfile.SelectedIndex directly, so this
-            ' list must keep the control's profile order.
-            For I = 0 To WmvProfileCount - 1
-                cboWmvProfile.Items.Add(AxWebcamCapture1.GetWmvProfileName(I))
-            Next I
+        WmvProfileCount = AxWebcamCapture1.GetWmvProfileCount()
+        ' WMV profiles are read from 0 to count-1, like the device and compressor loops.
+        ' SetWmvProfile later gets cboWmvProfile.SelectedIndex directly, so this
+        ' list must keep the control's profile order.
+        For I = 0 To WmvProfileCount - 1
+            cboWmvProfile.Items.Add(AxWebcamCapture1.GetWmvProfileName(I))
+        Next I
 
-            If cboWmvProfile.Items.Count > 0 Then
-                cboWmvProfile.SelectedIndex = 0
-            End If
+        If cboWmvProfile.Items.Count > 0 Then
+            cboWmvProfile.SelectedIndex = 0
+        End If
 
     End Sub
 
