@@ -80,11 +80,11 @@ Public Class Form1
     End Sub
 
     Private Sub cmdSetVideoDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetVideoDevice.Click
-        AxWebcamCapture1.SetVideoDevicesName((cboVideoDevices.Text))
+        AxWebcamCapture1.SetVideoDevicesName(cboVideoDevices.Text)
     End Sub
 
     Private Sub cmdSetAudioDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetAudioDevice.Click
-        AxWebcamCapture1.SetAudioDevicesName((cboAudioDevices.Text))
+        AxWebcamCapture1.SetAudioDevicesName(cboAudioDevices.Text)
     End Sub
 
 
@@ -98,7 +98,7 @@ Public Class Form1
         If Not oldImage Is Nothing Then oldImage.Dispose()
         AxWebcamCapture1.GetCurrentImage(strFileName)
         PictureBox1.Image = System.Drawing.Image.FromFile(strFileName)
-        MsgBox(strFileName & " is saved completely", , )
+        MsgBox(strFileName & " is saved completely")
     End Sub
 
     Public Function App_Path() As String
@@ -135,7 +135,7 @@ Public Class Form1
         ' The file type comes from the combo index, so it relies on AVI being item 0 and WMV item
         ' 1. With no selection (-1), nothing is started and the buttons stay as they were.
         If AxWebcamCapture1.XOutputFileType = 0 Then
-            AxWebcamCapture1.SetAVICompressor((cboAVICompressors.Text))
+            AxWebcamCapture1.SetAVICompressor(cboAVICompressors.Text)
             ' The text is passed as typed. The form notes that a negative quality or key frame
             ' rate means the default values, which is why the boxes start at -1.
             AxWebcamCapture1.SetAVIFrameRate(txtFrameRate.Text)
