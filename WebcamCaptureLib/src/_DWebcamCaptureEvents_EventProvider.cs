@@ -14,11 +14,9 @@ namespace WebcamCaptureLib {
                     Init();
                 }
                 _DWebcamCaptureEvents_SinkHelper helper = new _DWebcamCaptureEvents_SinkHelper();
-                int cookie = 0;
                 // Every add advises a separate sink and gets its own cookie, even for a handler
                 // that is already subscribed. Unadvise on remove needs that cookie.
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_MouseUpDelegate = handler;
                 // The helper is listed only after Advise returns. If Advise throws, nothing is
                 // added.
@@ -68,9 +66,7 @@ namespace WebcamCaptureLib {
                     Init();
                 }
                 _DWebcamCaptureEvents_SinkHelper helper = new _DWebcamCaptureEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_MouseMoveDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
@@ -107,9 +103,7 @@ namespace WebcamCaptureLib {
                     Init();
                 }
                 _DWebcamCaptureEvents_SinkHelper helper = new _DWebcamCaptureEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_MouseDownDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
@@ -146,9 +140,7 @@ namespace WebcamCaptureLib {
                     Init();
                 }
                 _DWebcamCaptureEvents_SinkHelper helper = new _DWebcamCaptureEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_DblClickDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
@@ -185,9 +177,7 @@ namespace WebcamCaptureLib {
                     Init();
                 }
                 _DWebcamCaptureEvents_SinkHelper helper = new _DWebcamCaptureEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_ClickDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
